@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents InputFolderBrowser As FolderBrowserDialog
+    Friend WithEvents BG_Worker As ComponentModel.BackgroundWorker
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents OutputFolderBrowser As FolderBrowserDialog
+    Friend WithEvents PercentageToUseTextBox As TextBox
+    Friend WithEvents MinimumObsPctgLabel As Label
+    Friend WithEvents StopwordsTextbox As TextBox
+    Friend WithEvents StopListLabel As Label
+    Friend WithEvents StopWordsButton As Button
+    Friend WithEvents Label5 As Label
+    Friend WithEvents ConversionTextbox As TextBox
+    Friend WithEvents ConversionLoadButton As Button
+    Friend WithEvents WCExcludeTextBox As TextBox
+    Friend WithEvents WCExcludeLabel As Label
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents NgramTextBox As TextBox
+    Friend WithEvents Ngramlabel As Label
+    Friend WithEvents MinimumObsPctgLabel2 As Label
+    Friend WithEvents BG_Worker_Filecount As ComponentModel.BackgroundWorker
+    Friend WithEvents SubGramCheckBox As CheckBox
+    Friend WithEvents BG_Worker_Send_Email As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SelectFolderToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OutputOptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateFrequencyListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateFrequencyFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateDictionaryFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SortFrequencyDictionaryOutputToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents FileMenuStrip As MenuStrip
+    Friend WithEvents AnalyzeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateBinaryOutputToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateVerboseOutputToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateDocumentTermFrequencyOutputToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GenerateTFIDFOutputToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ChooseNumberOfDecimalsForOutputFilesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UsePreExistingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FrequencyListGenerationOptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ComputeNetworkForEachFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SuppressFileFrequencyOutputsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BigDataOptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TextHandlingOptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripEncodingComboBox As ToolStripComboBox
+End Class
