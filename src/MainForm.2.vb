@@ -392,6 +392,139 @@ Partial Public Class MainForm
 
     End Sub
 
+    Private Sub SelectFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectFolderToolStripMenuItem.Click
+        ' Cancel leaves the folder and the controls as they are. The scan's completed handler
+        ' reports what it found and unlocks the inputs.
+        If InputFolderBrowser.ShowDialog() = DialogResult.OK Then
+            OutputOptions.FilesAreInHere = InputFolderBrowser.SelectedPath
+            DisableAllStuff()
+            BG_Worker_Filecount.RunWorkerAsync()
+        End If
+    End Sub
+    Private Sub ReadyTimer_Tick(sender As Object, e As EventArgs) Handles ReadyTimer.Tick
+        ' Blinks Analyze! while files are ready; ToArgb compares the colour itself, not its name.
+        If AnalyzeToolStripMenuItem.BackColor.ToArgb() = Color.LightSkyBlue.ToArgb() Then
+            AnalyzeToolStripMenuItem.BackColor = Color.LightGreen
+        Else
+            AnalyzeToolStripMenuItem.BackColor = Color.LightSkyBlue
+        End If
+    End Sub
+    Private Sub ScanSubfoldersFortxtFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScanSubfoldersFortxtFilesToolStripMenuItem.Click
+        If ScanSubfoldersFortxtFilesToolStripMenuItem.Checked Then
+            OutputOptions.SearchFolderDepth = IO.SearchOption.AllDirectories
+        Else
+            OutputOptions.SearchFolderDepth = IO.SearchOption.TopDirectoryOnly
+        End If
+    End Sub
+    Private Sub CancelAnalysisToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelAnalysisToolStripMenuItem.Click
+        ' The run stops at its next check; BG_Worker_RunWorkerCompleted puts the caption back.
+        If BG_Worker.IsBusy Then
+            BG_Worker.CancelAsync()
+            CancelAnalysisToolStripMenuItem.Text = "Cancelling..."
+        End If
+    End Sub
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
+        AboutForm.ShowDialog()
+    End Sub
+    Private Sub SegmentationOptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SegmentationOptionsToolStripMenuItem.Click
+        SegmentOptionForm.ShowDialog()
+        ' A new segment size may now be below the minimum word count, which this warns about.
+        UpdateTextBoxValueDependencies()
+    End Sub
+    ''' <summary>
+    ''' The dialog's controls start from the settings and the menu items, and are written back to
+    ''' both when it closes, so the menus and the dialog always show the same values.
+    ''' </summary>
+    Private Sub FrequencyListGenerationOptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FrequencyListGenerationOptionsToolStripMenuItem.Click
+        Using options As New OutputOptionsForm
+            options.FrequencyCombinationSlider.Value = OutputOptions.Number_Of_Items_To_Combine
+            options.Decrement_Checkbox.Checked = OutputOptions.Decrement_Combination_Number_Each_Passthrough
+            options.AutoAdjustDecrements_Checkbox.Checked = OutputOptions.AutoAdjustDecrements
+            options.PruneNgramsCheckbox.Checked = OutputOptions.PruneLowBaserates
+            options.PruneBaserateFloorBox.Text = OutputOptions.PruneLowBaserates_Floor.ToString
+            options.PruneBaseratePassBox.Text = OutputOptions.PruneLowBaserates_PassNumb.ToString
+            options.SkipIndexing_Checkbox.Checked = OnTheFlyFolderIndexingToolStripMenuItem.Checked
+            options.SubfolderSearch_Checkbox.Checked = ScanSubfoldersFortxtFilesToolStripMenuItem.Checked
+            options.IgnoreReadErrorsCheckbox.Checked = SkipFilesThatCannotBeOpenedReadToolStripMenuItem.Checked
+            options.RoundingTextBox.Text = NumberOfDecimalsComboBox.Text
+            options.Send_Email_Checkbox.Checked = OutputOptions.Send_Email
+            options.ShowDialog()
+
+            OutputOptions.Number_Of_Items_To_Combine = CUShort(options.FrequencyCombinationSlider.Value)
+            OutputOptions.Decrement_Combination_Number_Each_Passthrough = options.Decrement_Checkbox.Checked
+            OutputOptions.AutoAdjustDecrements = options.AutoAdjustDecrements_Checkbox.Checked
+            OutputOptions.PruneLowBaserates = options.PruneNgramsCheckbox.Checked
+            OutputOptions.PruneLowBaserates_Floor = CUShort(Val(options.PruneBaserateFloorBox.Text))
+            OutputOptions.PruneLowBaserates_PassNumb = CUShort(Val(options.PruneBaseratePassBox.Text))
+            OnTheFlyFolderIndexingToolStripMenuItem.Checked = options.SkipIndexing_Checkbox.Checked
+            ScanSubfoldersFortxtFilesToolStripMenuItem.Checked = options.SubfolderSearch_Checkbox.Checked
+            ScanSubfoldersFortxtFilesToolStripMenuItem_Click(sender, e)
+            SkipFilesThatCannotBeOpenedReadToolStripMenuItem.Checked = options.IgnoreReadErrorsCheckbox.Checked
+            ' The decimals list holds 1 to 15 at indices 0 to 14.
+            NumberOfDecimalsComboBox.SelectedIndex = CInt(Math.Min(15, Math.Max(1, Val(options.RoundingTextBox.Text)))) - 1
+            OutputOptions.Send_Email = options.Send_Email_Checkbox.Checked
+        End Using
+    End Sub
+    Private Sub GenerateFrequencyFileToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles GenerateFrequencyFileToolStripMenuItem.CheckedChanged, GenerateFrequencyFileToolStripMenuItem.Click
+        OutputOptions.RescanForFreq = GenerateFrequencyFileToolStripMenuItem.Checked
+        OutputOptions.TDFs_Only = Not OutputOptions.RescanForFreq
+        If OutputOptions.RescanForFreq Then
+            ReenableAllStuff()
+        Else
+            ' Without a frequency list only term-frequency files are written, so nothing that
+            ' builds on the list can be chosen.
+            For Each OOT As ToolStripItem In {GenerateDictionaryFileToolStripMenuItem, SortFrequencyDictionaryOutputToolStripMenuItem, FrequencyListGenerationOptionsToolStripMenuItem, GenerateBinaryOutputToolStripMenuItem, GenerateVerboseOutputToolStripMenuItem, GenerateDocumentTermFrequencyOutputToolStripMenuItem, GenerateTFIDFOutputToolStripMenuItem, ChooseNumberOfDecimalsForOutputFilesToolStripMenuItem}
+                OOT.Enabled = False
+            Next
+            PercentageToUseTextBox.Enabled = False
+            MinimumObsPctgLabel.ForeColor = Color.Gray
+            MinimumObsPctgLabel2.ForeColor = Color.Gray
+        End If
+    End Sub
+    Private Sub UsePreExistingToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles UsePreExistingToolStripMenuItem.CheckedChanged
+        OutputOptions.Use_Premade_TDFs = UsePreExistingToolStripMenuItem.Checked
+        OutputOptions.Create_TDFs = Not OutputOptions.Use_Premade_TDFs
+        OutputOptions.UsePremadeFreqList = False
+        OutputOptions.PremadeFreqListContents.Clear()
+        If OutputOptions.Use_Premade_TDFs Then
+            ' The term-frequency files already exist, so their N and sub-grams are fixed.
+            NgramTextBox.Enabled = False
+            Ngramlabel.ForeColor = Color.Gray
+            SubGramCheckBox.Enabled = False
+            ' Cancel keeps building the frequency list from the term-frequency files.
+            If FreqListFinder.ShowDialog() = DialogResult.OK Then
+                OutputOptions.UsePremadeFreqList = True
+                OutputOptions.PremadeFreqListContents.Append(IO.File.ReadAllText(FreqListFinder.FileName, OutputOptions.ReadWriteEncoding))
+                GenerateFrequencyFileToolStripMenuItem.Enabled = False
+                WCExcludeTextBox.Enabled = False
+                WCExcludeLabel.ForeColor = Color.Gray
+            End If
+        Else
+            ReenableAllStuff()
+        End If
+    End Sub
+    Private Sub ComputeNetworkForEachFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ComputeNetworkForEachFileToolStripMenuItem.Click
+        OutputOptions.Individual_Networks = ComputeNetworkForEachFileToolStripMenuItem.Checked
+        SuppressFileFrequencyOutputsToolStripMenuItem.Enabled = OutputOptions.Individual_Networks
+        EdgeDetectionMethodList.Enabled = OutputOptions.Individual_Networks
+    End Sub
+    Private Sub EdgeDetectionMethodList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles EdgeDetectionMethodList.SelectedIndexChanged
+        ' Item 0 is the baserate method, item 1 the skip-gram method.
+        OutputOptions.BaserateMethodNetwork = (EdgeDetectionMethodList.SelectedIndex = 0)
+    End Sub
+    ''' <summary>
+    ''' Dictionary n-grams are matched against the lower-cased text, so the box keeps lower case.
+    ''' </summary>
+    Private Sub DictionaryTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DictionaryTextBox.KeyPress
+        e.KeyChar = Char.ToLower(e.KeyChar)
+    End Sub
+    Private Sub DictionaryTextBox_Leave(sender As Object, e As EventArgs) Handles DictionaryTextBox.Click, DictionaryTextBox.Leave
+        ' Only a changed text is written back, so a click keeps the caret where it was.
+        If DictionaryTextBox.Text <> DictionaryTextBox.Text.ToLower() Then
+            DictionaryTextBox.Text = DictionaryTextBox.Text.ToLower()
+        End If
+    End Sub
+
     Private Sub SubGramCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles SubGramCheckBox.CheckedChanged
         If SubGramCheckBox.Checked = True Then
             OutputOptions.NsubXgrams = True

@@ -12,7 +12,7 @@ Public Class DialogCloser
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If openForm.Modal Then
+            If openForm.Modal AndAlso openForm.Visible Then
                 Captions.Add(openForm.Text)
                 If BeforeClose IsNot Nothing Then BeforeClose(openForm)
                 openForm.Close()
