@@ -1,10 +1,4 @@
 Public Class HandlerTests
-    Private Shared Function ShowMainForm() As MainForm
-        Dim form As New MainForm()
-        form.Show()
-        Return form
-    End Function
-
     <Fact>
     Public Sub FolderScanFindsTextFilesOrSaysNone()
         Dim docs As String = TestFolders.Make("a.txt", "one two")
