@@ -60,7 +60,7 @@ Partial Public Class MainForm
             MsgBox("Text analysis cancelled!", MsgBoxStyle.Information, "Put on the brakes!")
 
             ' Restores the menu caption for the next run.
-            CancelAnalysisToolStripMenuItem.Text = "Cancel"
+            CancelAnalysisToolStripMenuItem.Text = "Cancel Analysis"
 
         Else
             If OutputOptions.Send_Email = True Then
@@ -615,7 +615,7 @@ Partial Public Class MainForm
                 Try
                     mail.Subject = "MEH Error Notification"
                     Dim emailstring As String
-                    emailstring = "MEH has run into a problem while processing your text. No N-grams occur at a high enough frequency to be included in further analysis. You may consider lowering your minimum cutoffs to less restrictive values." + vbNewLine
+                    emailstring = NgramFrequencyErrorMessage + vbNewLine
                     emailstring += vbNewLine + "Sorry about the fuss," + vbNewLine + "-The Meaning Extraction Helper"
                     mail.Body = emailstring
                     MEHmail.Send(mail)

@@ -52,6 +52,17 @@ Public Class TermFrequencyTests
     End Sub
 
     <Fact>
+    Public Sub LemmatizationForTheChosenLanguage()
+        Dim input As String = TestFolders.Make("a.txt", "The cats were here")
+        Using closer As New DialogCloser(), form As MainForm = ShowMainForm()
+            form.UseLemmagenLemmatizationToolstripMenu.Checked = True
+            form.GenerateFrequencyFileToolStripMenuItem.PerformClick()
+            Dim result As String = Analyze(form, closer, input)
+            Assert.Equal({"the" & vbTab & "1", "cat" & vbTab & "1", "be" & vbTab & "1", "here" & vbTab & "1"}, Output(result, "MEH Term Frequencies", "a-1.txt").Skip(1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CancelStopsTheRun()
         Dim texts As New List(Of String)
         For i As Integer = 1 To 300
@@ -67,6 +78,7 @@ Public Class TermFrequencyTests
             form.CancelAnalysisToolStripMenuItem.PerformClick()
             DialogCloser.WaitFor(Function() Not form.BG_Worker.IsBusy AndAlso form.AnalyzeToolStripMenuItem.Enabled)
             Assert.Contains("Put on the brakes!", closer.Captions)
+            Assert.Equal("Cancel Analysis", form.CancelAnalysisToolStripMenuItem.Text)
             Dim tfFolder As String = Directory.GetDirectories(form.OutputFolderBrowser.SelectedPath, "MEH Term Frequencies*").Single()
             Assert.True(Directory.GetFiles(tfFolder).Length < 300)
         End Using
