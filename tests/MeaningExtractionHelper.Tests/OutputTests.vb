@@ -11,7 +11,9 @@ Public Class OutputTests
             form.GenerateDictionaryFileToolStripMenuItem.Checked = True
             form.GenerateTFIDFOutputToolStripMenuItem.Checked = True
             form.ComputeNetworkForEachFileToolStripMenuItem.PerformClick()
+            form.SuppressFileFrequencyOutputsToolStripMenuItem.Checked = True
             Dim result As String = Analyze(form, closer, Fruit())
+            Assert.Empty(Directory.GetDirectories(result, "MEH Term Frequencies*"))
             Assert.Equal({"N-gram,Frequency,Observations,Percentage of Observations", "apple,3,2,66.66667", "banana,2,2,66.66667", "cherry,1,1,33.33333"}, Output(result, "MEH Frequency List").Take(4))
             Assert.Equal({"apple", "banana", "fig", "kiwi"}, Output(result, "MEH Dictionary"))
             Dim header As String = "Filename,Segment,WC,apple,banana,fig,kiwi"
