@@ -184,11 +184,6 @@ Partial Public Class MainForm
             If BG_Worker.CancellationPending Then Exit Sub
         Next
         NumberOfObservationsBeingUsed = CULng(observations.Count)
-        Dim frequencyList As IEnumerable(Of NGram_Freq_Item) = CombineFrequencyTables(tables).Values
-        For Each item As NGram_Freq_Item In frequencyList
-            item.Obs_Percentage = item.Obs_Count / NumberOfObservationsBeingUsed * 100
-        Next
-        If OutputOptions.SortFreqDictionary Then frequencyList = frequencyList.OrderByDescending(Function(item) item.Total_WordCount).ThenBy(Function(item) item.NGram_Item)
 
         ' Kept: the n-grams in at least the minimum percentage of the used observations (from the
         ' pre-made list when one is used), then every dictionary word.
@@ -200,6 +195,11 @@ Partial Public Class MainForm
                 If parts.Length >= 4 AndAlso Val(parts(3).Replace(",", ".")) >= threshold Then kept.Add(parts(0))
             Next
         Else
+            Dim frequencyList As IEnumerable(Of NGram_Freq_Item) = CombineFrequencyTables(tables).Values
+            For Each item As NGram_Freq_Item In frequencyList
+                item.Obs_Percentage = item.Obs_Count / NumberOfObservationsBeingUsed * 100
+            Next
+            If OutputOptions.SortFreqDictionary Then frequencyList = frequencyList.OrderByDescending(Function(item) item.Total_WordCount).ThenBy(Function(item) item.NGram_Item)
             Dim listText As New StringBuilder("N-gram" & d & "Frequency" & d & "Observations" & d & "Percentage of Observations" & vbCrLf)
             For Each item As NGram_Freq_Item In frequencyList
                 listText.Append(item.NGram_Item & d & item.Total_WordCount & d & item.Obs_Count & d & FormatOutputNumber(item.Obs_Percentage, d) & vbCrLf)
@@ -238,7 +238,6 @@ Partial Public Class MainForm
             For column As Integer = 0 To columns.Count - 1
                 If nGrams.ContainsKey(columns(column).NGram_Item) Then
                     counts(column) = nGrams(columns(column).NGram_Item).Total_WordCount
-                    columns(column).Total_WordCount += counts(column)
                     columns(column).Obs_Count += 1UL
                 End If
             Next
@@ -292,7 +291,7 @@ Partial Public Class MainForm
                 Next
                 Directory.CreateDirectory(OutputOptions.Network_Data_Folder & "Baserate Method\" & Path.GetDirectoryName(document.Key))
                 Dim networkFile As String = "MEH Network Data " & fileDateTime & "\Baserate Method\" & document.Key.Substring(0, document.Key.Length - 4) & ".csv"
-                If Not WriteOutputFile(networkFile, networkText.ToString().Replace("qqnumberqq", "#")) Then Exit Sub
+                If Not WriteOutputFile(networkFile, networkText.ToString().Replace("qqnumberqq", "#")) Or BG_Worker.CancellationPending Then Exit Sub
             Next
         End If
     End Sub
