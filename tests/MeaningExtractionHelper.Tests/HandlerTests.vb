@@ -5,7 +5,7 @@ Public Class HandlerTests
         Dim empty As String = TestFolders.Make()
         Using closer As New DialogCloser(), form As MainForm = ShowMainForm()
             OutputOptions.SearchFolderDepth = SearchOption.TopDirectoryOnly
-            closer.BeforeClose = Sub(dialog) dialog.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")?.PerformClick()
+            closer.BeforeClose = AddressOf PressOK
             form.InputFolderBrowser.SelectedPath = docs
             form.SelectFolderToolStripMenuItem.PerformClick()
             DialogCloser.WaitFor(Function() form.SelectFolderToolStripMenuItem.Enabled AndAlso Not form.BG_Worker_Filecount.IsBusy)

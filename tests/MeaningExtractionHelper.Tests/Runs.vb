@@ -24,13 +24,27 @@ Public Module Runs
         Return form
     End Function
 
-    Public Function Analyze(form As MainForm, closer As DialogCloser, input As String) As String
+    ''' <summary>Answers a dialog (folder browser, message box) with its OK button.</summary>
+    Public Sub PressOK(dialog As Form)
+        dialog.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")?.PerformClick()
+    End Sub
+
+    Public Function StartAnalysis(form As MainForm, closer As DialogCloser, input As String) As String
         Dim output As String = TestFolders.Make()
         OutputOptions.FilesAreInHere = input
         form.OutputFolderBrowser.SelectedPath = output
-        closer.BeforeClose = Sub(dialog) dialog.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")?.PerformClick()
+        closer.BeforeClose = AddressOf PressOK
         form.AnalyzeToolStripMenuItem.PerformClick()
+        Return output
+    End Function
+
+    Public Sub WaitForRun(form As MainForm)
         DialogCloser.WaitFor(Function() Not form.BG_Worker.IsBusy AndAlso form.AnalyzeToolStripMenuItem.Enabled)
+    End Sub
+
+    Public Function Analyze(form As MainForm, closer As DialogCloser, input As String) As String
+        Dim output As String = StartAnalysis(form, closer, input)
+        WaitForRun(form)
         Return output
     End Function
 

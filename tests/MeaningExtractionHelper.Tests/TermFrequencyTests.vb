@@ -71,15 +71,12 @@ Public Class TermFrequencyTests
         Dim input As String = TestFolders.Make(texts.ToArray())
         Using closer As New DialogCloser(), form As MainForm = ShowMainForm()
             form.ProcessorsToUseComboBox.Text = "1"
-            OutputOptions.FilesAreInHere = input
-            form.OutputFolderBrowser.SelectedPath = TestFolders.Make()
-            closer.BeforeClose = Sub(dialog) dialog.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")?.PerformClick()
-            form.AnalyzeToolStripMenuItem.PerformClick()
+            Dim result As String = StartAnalysis(form, closer, input)
             form.CancelAnalysisToolStripMenuItem.PerformClick()
-            DialogCloser.WaitFor(Function() Not form.BG_Worker.IsBusy AndAlso form.AnalyzeToolStripMenuItem.Enabled)
+            WaitForRun(form)
             Assert.Contains("Put on the brakes!", closer.Captions)
             Assert.Equal("Cancel Analysis", form.CancelAnalysisToolStripMenuItem.Text)
-            Dim tfFolder As String = Directory.GetDirectories(form.OutputFolderBrowser.SelectedPath, "MEH Term Frequencies*").Single()
+            Dim tfFolder As String = Directory.GetDirectories(result, "MEH Term Frequencies*").Single()
             Assert.True(Directory.GetFiles(tfFolder).Length < 300)
         End Using
     End Sub
