@@ -145,9 +145,6 @@ Partial Public Class MainForm
                         End If
                     Next
                 Next
-                For Each item As NGram_Freq_Item In combined.Values
-                    item.Pass_Number = pass
-                Next
                 If OutputOptions.PruneLowBaserates And pass >= OutputOptions.PruneLowBaserates_PassNumb Then
                     combined = combined.Values.Where(Function(item) item.Total_WordCount >= OutputOptions.PruneLowBaserates_Floor).ToDictionary(Function(item) item.NGram_Item)
                 End If
@@ -178,7 +175,8 @@ Partial Public Class MainForm
             ' Observations under "Min. Word Count Allowed" are left out of everything that follows.
             If wordCount >= minimumWords Then
                 observations.Add(tfFile)
-                tables.Add(nGrams)
+                ' A pre-made list replaces the combined table, so its parts are not kept.
+                If Not OutputOptions.UsePremadeFreqList Then tables.Add(nGrams)
             End If
             BG_Worker.ReportProgress(observations.Count)
             If BG_Worker.CancellationPending Then Exit Sub

@@ -7,7 +7,7 @@ Public Class NGram_Freq_Item
     Public Total_WordCount As ULong
     ''' <summary>Observations (term-frequency files) that hold the n-gram.</summary>
     Public Obs_Count As ULong
-    ''' <summary>The combining pass that last merged this entry.</summary>
+    ''' <summary>The pass number handed to the constructor (0 from FileAnalysis.ProcessFile).</summary>
     Public Pass_Number As ULong
     ''' <summary>Obs_Count as a percentage of the observations used.</summary>
     Public Obs_Percentage As Double
